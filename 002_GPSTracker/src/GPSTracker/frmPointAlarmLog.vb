@@ -52,5 +52,11 @@ Public Class frmPointAlarmLog
         Me.Show()
         Me.Focus()
     End Sub
+
+    Private Sub GridAlarmLog_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GridAlarmLog.CellDoubleClick
+        If e.RowIndex < 0 Then Exit Sub
+        Dim frm As New frmAlarm
+        frm.Alarm(PointID, GridAlarmLog.Rows(e.RowIndex).Cells(0).Value.ToString)
+    End Sub
 End Class
 End Namespace
