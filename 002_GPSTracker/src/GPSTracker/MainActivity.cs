@@ -84,7 +84,7 @@ namespace GpsTracker
         {
             base.OnCreate(savedInstanceState);
             SetContentView(Resource.Layout.Main);
-            _listView = FindViewById<ListView>(Resource.Id.ListView);
+            _listView = FindViewById<ListView>(Resource.Id.LstViewMain);
             _isGooglePlayServicesInstalled = IsGooglePlayServicesInstalled();
 
             mStartUpdatesButton = (Button)FindViewById(Resource.Id.start_updates_button);
@@ -560,7 +560,7 @@ namespace GpsTracker
                 // the UI thread when called from UpdateUi.
                 using (var client = new Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp))
                 {
-                    var endPoint = new IPEndPoint(IPAddress.Parse("203.0.113.10"), 10001);
+                    var endPoint = new IPEndPoint(IPAddress.Parse(Android.Preferences.PreferenceManager.GetDefaultSharedPreferences(this).GetString("server_address", "203.0.113.10")), 10001);
                     client.Connect(endPoint);
 
                     Console.WriteLine("Is Connected: " + client.Connected.ToString());
