@@ -87,7 +87,7 @@ Friend Class Desk
     Public Sub AddAlarms(ByVal ImageURL As String)
         Sql("Insert Into [Point] (PointID, Name) Values ('P2', 'Dog'), ('P1', 'Car')")
         Sql("Insert Into AlarmLog (PointID, MapX, MapY, Direction, AlarmCase, Description, ImageURL) Values " &
-            "('P1', 113.5, 22.25, 90, '03', 'LBS', ''), ('P1', 1, 2, 200, '06', '', @p0), ('P2', 0, 0, 10, '01', '', '')", ImageURL)
+            "('P1', 113.26, 23.12, 90, '03', 'LBS', ''), ('P1', 1, 2, 200, '06', '', @p0), ('P2', 0, 0, 10, '01', '', '')", ImageURL)
     End Sub
 
     Public Shared Function Column(ByVal Grid As DataGridView, ByVal Index As Integer) As String

@@ -133,7 +133,7 @@ Public Class JobTests
                 Assert.Equal("Car(IMEI:P1)", Alarm.labPointName.Text)
                 Assert.Contains("Speed: 0km/H  East(90)", Alarm.txtAlarmInfo.Text)
                 Alarm.btShowPoint.PerformClick()
-                Assert.Equal("Point ID: P1  Longitude: 113.5  Latitude: 22.25", Main.labStatus.Text)
+                Assert.Equal("Point ID: P1  Longitude: 113.26  Latitude: 23.12", Main.labStatus.Text)
                 Assert.True(Main.lvPoint.Items("P1").Selected)
             End Sub)
         End Using
