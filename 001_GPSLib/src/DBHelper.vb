@@ -34,21 +34,24 @@ Public Class DBHelper
         conn.Open()
         Dim cmd As New SqlCommand
         Dim spTran As SqlTransaction = conn.BeginTransaction()
-
-        cmd.Connection = conn
-        cmd.CommandText = sqlstr
-        cmd.CommandType = CommandType.Text
-        cmd.CommandTimeout = 180
-        cmd.Transaction = spTran
-        cmd.ExecuteNonQuery()
-        spTran.Commit()
-        cmd.Dispose()
-        cmd = Nothing
-        spTran.Dispose()
-        spTran = Nothing
-        conn.Close()
-        conn.Dispose()
-        conn = Nothing
+        Try
+            cmd.Connection = conn
+            cmd.CommandText = sqlstr
+            cmd.CommandType = CommandType.Text
+            cmd.CommandTimeout = 180
+            cmd.Transaction = spTran
+            cmd.ExecuteNonQuery()
+            spTran.Commit()
+        Finally
+            ' Disposing a transaction that was not committed rolls it back.
+            cmd.Dispose()
+            cmd = Nothing
+            spTran.Dispose()
+            spTran = Nothing
+            conn.Close()
+            conn.Dispose()
+            conn = Nothing
+        End Try
 
         Return True
     End Function

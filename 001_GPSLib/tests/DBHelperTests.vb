@@ -56,6 +56,12 @@ Public Class DBHelperTests
     Public Sub FailingStatementThrows()
         Assert.Throws(Of SqlException)(Function() Db.ExecuteSQL("INSERT INTO NoSuchTable VALUES (1)"))
         Assert.Throws(Of SqlException)(Function() Db.GetDataSet("SELECT * FROM NoSuchTable"))
+        ' A batch that fails halfway is rolled back and leaves the database free for the next one.
+        Assert.True(Db.ExecuteSQL("CREATE TABLE Device (DeviceID int)"))
+        Assert.Throws(Of SqlException)(Function() Db.ExecuteSQL("INSERT INTO Device VALUES (1); INSERT INTO NoSuchTable VALUES (1)"))
+        Assert.True(Db.ExecuteSQL("INSERT INTO Device VALUES (2)"))
+        Assert.Equal(New Object() {2}, Db.GetDataSet("SELECT DeviceID FROM Device").Tables(0).Rows(0).ItemArray)
+        Assert.Equal(1, Db.GetDataSet("SELECT DeviceID FROM Device").Tables(0).Rows.Count)
     End Sub
 
     <Fact>
