@@ -71,6 +71,7 @@ CREATE TABLE AlarmLog (
     Description TEXT DEFAULT '',
     TEL TEXT,
     Oil DOUBLE DEFAULT 0,
+    Oil2 DOUBLE DEFAULT 0,
     Temperature DOUBLE DEFAULT 0,
     LBS BOOLEAN DEFAULT 0,
     ACCStatus TEXT,

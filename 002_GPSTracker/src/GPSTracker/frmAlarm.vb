@@ -43,7 +43,7 @@ Public Class frmAlarm
             Cnt = Cnt & GetLanguageString("Grid_Speed") & ": " & R("Speed").ToString & "km/H  " & GetDirectionDescription(Val(R("Direction").ToString)) & "(" & R("Direction").ToString & ")" & vbCrLf
             Cnt = Cnt & GetLanguageString("Grid_Altitude") & ": " & R("Altitude").ToString & "m" & vbCrLf
             Cnt = Cnt & GetLanguageString("Grid_Oil") & "1: " & R("Oil").ToString & "%" & vbCrLf
-            Cnt = Cnt & GetLanguageString("Grid_Oil") & "2: " & R("Oil").ToString & "%" & vbCrLf
+            Cnt = Cnt & GetLanguageString("Grid_Oil") & "2: " & R("Oil2").ToString & "%" & vbCrLf
             Cnt = Cnt & GetLanguageString("Grid_Temperature") & ": " & R("Temperature").ToString & vbCrLf
             Cnt = Cnt & GetLanguageString("LBS") & ": " & R("LBS").ToString & vbCrLf
             Cnt = Cnt & GetLanguageString("Grid_ACCStatus") & ": " & R("ACCStatus").ToString & vbCrLf

@@ -184,12 +184,12 @@ Module mdlMain
         End Try
     End Function
 
-    '5330.24581 -> 53.506097'转换GPS的经纬度到实际经纬度
+    '5330.24581 -> 53.504097'转换GPS的经纬度到实际经纬度
     Public Function ConvertGPSPoint(ByVal PointNum As Double) As Double
         Try
             ' The result is rounded to six decimals by formatting with N6 and parsing back. Any
             ' exception returns 0.
-            Return CType((CLng(PointNum) \ 100 + (PointNum - CLng(PointNum) \ 100 * 100) / 60).ToString("N6"), Double)
+            Return CType((CLng(PointNum) \ 100 + (PointNum - (CLng(PointNum) \ 100) * 100) / 60).ToString("N6"), Double)
         Catch ex As Exception
             Return 0
         End Try

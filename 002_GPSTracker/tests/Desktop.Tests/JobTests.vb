@@ -124,6 +124,7 @@ Public Class JobTests
     Public Sub Job6_AlarmRowShowsDetailAndShowsPointOnMainWindow()
         Using D As New Desk
             D.AddAlarms("")
+            D.Sql("Update AlarmLog Set Oil=40, Oil2=55")
             D.Start(Sub(Main)
                 Dim Log As DataGridView = OpenAlarmLog(Main)
                 Main.lvPoint.SelectedItems.Clear()
@@ -132,6 +133,7 @@ Public Class JobTests
                 Assert.True(Alarm.txtAlarmInfo.Visible And Not Alarm.picAlarmImage.Visible)
                 Assert.Equal("Car(IMEI:P1)", Alarm.labPointName.Text)
                 Assert.Contains("Speed: 0km/H  East(90)", Alarm.txtAlarmInfo.Text)
+                Assert.Contains("Oil1: 40%" & vbCrLf & "Oil2: 55%", Alarm.txtAlarmInfo.Text)
                 Alarm.btShowPoint.PerformClick()
                 Assert.Equal("Point ID: P1  Longitude: 113.26  Latitude: 23.12", Main.labStatus.Text)
                 Assert.True(Main.lvPoint.Items("P1").Selected)

@@ -41,6 +41,11 @@ Public Class RuleTests
     End Sub
 
     <Fact>
+    Public Sub ConvertGPSPoint_TurnsDegreesAndMinutesIntoDegrees()
+        Assert.Equal(53.504097, ConvertGPSPoint(5330.24581))
+    End Sub
+
+    <Fact>
     Public Sub SystemLog_FiltersByDays_AndDeletesTickedRowsOnlyOnYes()
         Using D As New Desk
             For Each Row In {"10 days", "3 days", "today a", "today b"}
