@@ -217,14 +217,16 @@ Public Class GPSImage
             ' A millisecond timestamp plus the IMEI keeps names apart. Two saves for one IMEI
             ' within the same millisecond would get the same name.
             Dim strImageName As String = DateTime.Now.ToString("yyyyMMddHHmmssfff") & "_" & _IMEI & ".jpg"
-            Dim imageStream As New System.IO.MemoryStream(OutData) 'Ê¹ÓÃÊý¾Ý´´½¨Ò»¸öÄÚ´æÁ÷
-            ' Decoding runs before the folder check, so bytes that are not an image write nothing.
-            Dim img As Image = Image.FromStream(imageStream) 'Ê¹ÓÃÄÚ´æÁ÷¹¹ÔìÒ»¸öÍ¼Æ¬
-            ' The folder sits beside the executable and is created on first use.
-            If Not System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\AlarmImages") Then
-                System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\AlarmImages")
-            End If
-            img.Save(My.Application.Info.DirectoryPath & "\AlarmImages\" & strImageName) '°ÑÍ¼Æ¬ÒÔjpg¸ñÊ½±£´æµ½Ä¿Â¼ÏÂ
+            Using imageStream As New System.IO.MemoryStream(OutData) 'Ê¹ÓÃÊý¾Ý´´½¨Ò»¸öÄÚ´æÁ÷
+                ' Decoding runs before the folder check, so bytes that are not an image write nothing.
+                Using img As Image = Image.FromStream(imageStream) 'Ê¹ÓÃÄÚ´æÁ÷¹¹ÔìÒ»¸öÍ¼Æ¬
+                    ' The folder sits beside the executable and is created on first use.
+                    If Not System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\AlarmImages") Then
+                        System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\AlarmImages")
+                    End If
+                    img.Save(My.Application.Info.DirectoryPath & "\AlarmImages\" & strImageName) '°ÑÍ¼Æ¬ÒÔjpg¸ñÊ½±£´æµ½Ä¿Â¼ÏÂ
+                End Using
+            End Using
             Save = strImageName
         Catch ex As Exception
             WriteLog("GPSImage", "Save Alarm Image Error:" & ex.Message.ToString)
@@ -242,6 +244,7 @@ Public Class GPSImage
         _LocationY = 0
         _Speed = 0
         _Direction = 0
+        _Altitude = 0
         _Oil = 0
         _Temperature = 0
         _TEL = Nothing
@@ -251,6 +254,7 @@ Public Class GPSImage
         _PackageCount = 0
         _ReceivedPackageNum = 0
         _Data = Nothing
+        _ReturnURLToGPS = False
     End Sub
 End Class
 End Namespace

@@ -9,6 +9,7 @@ Public Class clsMySocket
 
     Public Sub New(ByVal sTCPClient As TcpClient)
         MyClient = sTCPClient
+        MyBase.Client.Close() ' the base class's own socket is never connected
     End Sub
 
     Public Function MySocket() As TcpClient

@@ -80,7 +80,7 @@ Public Class frmSystemSettings
         If cobServer.Items.Count > 0 Then cobServer.SelectedIndex = 0
 
         ' The saved address overrides the first-item selection above.
-        cobServer.Text = GetSetting(My.Application.Info.Title, "Settings", "ServerIP", "")
+        cobServer.Text = GetSetting(My.Application.Info.Title, "Settings", "ServerIP", cobServer.Text)
         ' A missing or empty saved port falls back to 9000.
         txtPort.Text = IIf(GetSetting(My.Application.Info.Title, "Settings", "Port", "") = "", "9000", GetSetting(My.Application.Info.Title, "Settings", "Port", ""))
         txtEmailServer.Text = GetSetting(My.Application.Info.Title, "Settings", "EmailServer", "")

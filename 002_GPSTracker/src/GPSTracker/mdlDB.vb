@@ -21,6 +21,7 @@ Module mdlDB
             da.Fill(dst)
             CN.Close()
         Catch
+            CN.Close()
             GetDataSet = Nothing
             Exit Function
         End Try
@@ -42,6 +43,7 @@ Module mdlDB
             cmm.ExecuteNonQuery()
             CN.Close()
         Catch
+            CN.Close()
             ExecuteSQL = False
             Exit Function
         End Try

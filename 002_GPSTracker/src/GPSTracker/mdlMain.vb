@@ -367,38 +367,44 @@ Module mdlMain
         Dim stream As System.IO.Stream = response.GetResponseStream()
 
         Dim reader As New System.IO.BinaryReader(stream)
-        ' The first three response bytes are skipped; the Int32 after them must be 0 for a
-        ' position to follow.
-        reader.ReadByte()
-        reader.ReadByte()
-        reader.ReadByte()
-        If 0 = reader.ReadInt32() Then
-            Dim tmp2(3) As Byte
-            ' Latitude and longitude are big-endian Int32 values in millionths of a degree, so
-            ' 31230416 becomes 31.230416.
-            tmp2(3) = reader.ReadByte()
-            tmp2(2) = reader.ReadByte()
-            tmp2(1) = reader.ReadByte()
-            tmp2(0) = reader.ReadByte()
-            Lat = BitConverter.ToInt32(tmp2, 0) / 1000000.0
-            tmp2(3) = reader.ReadByte()
-            tmp2(2) = reader.ReadByte()
-            tmp2(1) = reader.ReadByte()
-            tmp2(0) = reader.ReadByte()
-            Lng = BitConverter.ToInt32(tmp2, 0) / 1000000.0
+        Try
+            ' The first three response bytes are skipped; the Int32 after them must be 0 for a
+            ' position to follow.
+            reader.ReadByte()
+            reader.ReadByte()
+            reader.ReadByte()
+            If 0 = reader.ReadInt32() Then
+                Dim tmp2(3) As Byte
+                ' Latitude and longitude are big-endian Int32 values in millionths of a degree, so
+                ' 31230416 becomes 31.230416.
+                tmp2(3) = reader.ReadByte()
+                tmp2(2) = reader.ReadByte()
+                tmp2(1) = reader.ReadByte()
+                tmp2(0) = reader.ReadByte()
+                Lat = BitConverter.ToInt32(tmp2, 0) / 1000000.0
+                tmp2(3) = reader.ReadByte()
+                tmp2(2) = reader.ReadByte()
+                tmp2(1) = reader.ReadByte()
+                tmp2(0) = reader.ReadByte()
+                Lng = BitConverter.ToInt32(tmp2, 0) / 1000000.0
+                reader.Close()
+                stream.Close()
+                response.Close()
+                Return True
+            Else
+                reader.Close()
+                stream.Close()
+                response.Close()
+                ' On a non-zero status both ByRef outputs are reset to 0 before returning False.
+                Lat = 0
+                Lng = 0
+                Return False
+            End If
+        Finally
+            ' A reply shorter than expected throws from a read; the reader and response close all the same.
             reader.Close()
-            stream.Close()
             response.Close()
-            Return True
-        Else
-            reader.Close()
-            stream.Close()
-            response.Close()
-            ' On a non-zero status both ByRef outputs are reset to 0 before returning False.
-            Lat = 0
-            Lng = 0
-            Return False
-        End If
+        End Try
     End Function
     '获取行进方向的文字描述
     Public Function GetDirectionDescription(ByVal Direction As Double) As String
@@ -427,8 +433,8 @@ Module mdlMain
     Public Function SendEmail(ByVal myMail As System.Net.Mail.MailMessage) As Boolean
         Try
             If String.IsNullOrEmpty(GetSetting(My.Application.Info.Title, "Settings", "EmailServer")) Or _
-               String.IsNullOrEmpty(GetSetting(My.Application.Info.Title, "Settings", "EmailServer")) Or _
-               String.IsNullOrEmpty(GetSetting(My.Application.Info.Title, "Settings", "EmailServer")) Then Return False
+               String.IsNullOrEmpty(GetSetting(My.Application.Info.Title, "Settings", "EmailAccount")) Or _
+               String.IsNullOrEmpty(GetSetting(My.Application.Info.Title, "Settings", "EmailPassword")) Then Return False
             If Not myMail Is Nothing Then
                 Dim smtpMail As New System.Net.Mail.SmtpClient(GetSetting(My.Application.Info.Title, "Settings", "EmailServer"))
                 With smtpMail
@@ -480,6 +486,7 @@ Module mdlMain
             Dim s As System.IO.Stream = wr.GetResponse.GetResponseStream
             Dim sr As System.IO.StreamReader = New System.IO.StreamReader(s, System.Text.Encoding.Default)
             Dim all As String = sr.ReadToEnd() '读取网站的数据
+            sr.Close()
             ' The IP is the text between the first "[" and the first "]". If either is missing,
             ' Substring throws and "" is returned.
             Dim startIndex As Integer = all.IndexOf("[") + 1 '开始的地方
@@ -500,6 +507,7 @@ Module mdlMain
             Dim s As System.IO.Stream = wr.GetResponse.GetResponseStream
             Dim sr As System.IO.StreamReader = New System.IO.StreamReader(s, System.Text.Encoding.Default)
             Dim all As String = sr.ReadToEnd() '读取网站的数据
+            sr.Close()
             Dim startIndex As Integer = all.IndexOf("[") + 1 '开始的地方
             Dim endIndex As Integer = all.IndexOf("]") '结束的地方
             Dim lsIPStr As String = all.Substring(startIndex, endIndex - startIndex) '截取到ＩＰ的在数据
