@@ -7,7 +7,9 @@ using System.Globalization;
 using System.IO;
 using System.Net;
 using System.Net.Sockets;
+using System.Reflection;
 using System.Text.RegularExpressions;
+using System.Threading.Tasks;
 using Android.App;
 using Android.Content;
 using Android.Locations;
@@ -101,6 +103,8 @@ static class Program
 
     static void Show(Activity activity, TcpListener server)
     {
+        // The activity sends off the UI thread: wait until its sends are done.
+        ((Task)typeof(MainActivity).GetField("_sendTask", BindingFlags.NonPublic | BindingFlags.Static).GetValue(null)).Wait();
         while (server.Pending())
         {
             using (var client = server.AcceptTcpClient())

@@ -78,6 +78,8 @@ namespace GpsTracker
         public double Accuracy;
 
         private List<AndroidHelper.GenericMessage> _gpsList = new List<AndroidHelper.GenericMessage>();
+        // The flush of the stored rows that runs last, shared by all instances of the activity.
+        private static Task _sendTask = Task.CompletedTask;
 
 
         protected override void OnCreate(Bundle savedInstanceState)
@@ -242,7 +244,12 @@ namespace GpsTracker
                     EventId = 7;
                     UpdateUi();
                     SetButtonsEnabledState();
-                    await StartLocationUpdates();
+                    // OnStart leaves the client disconnected while location is off, so it connects
+                    // here; OnConnected then starts the updates.
+                    if (mGoogleApiClient.IsConnected)
+                        await StartLocationUpdates();
+                    else
+                        mGoogleApiClient.Connect();
                 }
             }
             else
@@ -261,7 +268,9 @@ namespace GpsTracker
                 // the current fix.
                 mRequestingLocationUpdates = false;
                 SetButtonsEnabledState();
-                await StopLocationUpdates();
+                // A disconnected client holds no updates, and Play Services throws on one.
+                if (mGoogleApiClient.IsConnected)
+                    await StopLocationUpdates();
             }
         }
 
@@ -305,9 +314,8 @@ namespace GpsTracker
                     speedInMeter = GetDistanceInKilometres(mCurrentLocation, LastLocation);
                     LastLocation = mCurrentLocation;
                 }
-                // TotalDistance is a local that starts at zero on every call, so it only ever
-                // equals this call's segment.
-                double TotalDistance = 0;
+                // TotalDistance is the odometer so far, with this call's segment added below.
+                double TotalDistance = Odometer;
                 if (LastLocation != null)
                 {
                     TotalDistance = TotalDistance + speedInMeter;
@@ -329,9 +337,9 @@ namespace GpsTracker
                 }              
 
                 double Total = TotalDistance;
-                double Partial = speedInMeter;
+                double Partial = TotalDistance;
                 // Partial starts equal to TotalDistance, so the loop body does not run and
-                // Odometer is the distance since the previous fix.
+                // Odometer is the total distance so far.
                 while (Partial < TotalDistance)
                 {
                     Total = Total + Partial;
@@ -351,7 +359,7 @@ namespace GpsTracker
                 GetUi();
 
                 // Each fix is queued here and then moved into SQLite below.
-                _gpsList.Add(new GenericMessage { CompanyName = "WhiteLabel", IMEI = GetDeviceImei(), GPSDateTime = tststamp, DeviceSendingDateTime = speedInString,Longitude = mCurrentLocation.Longitude, Latitude = mCurrentLocation.Latitude, Heading = mCurrentLocation.Bearing, EventID = EventId, IgnitionStatus = 1, Odometer = TotalDistance, Hdop = 9, Speed = Math.Round(mCurrentLocation.Speed * 3.6,2), Battery = GetDeviceStatus() });
+                _gpsList.Add(new GenericMessage { CompanyName = "WhiteLabel", IMEI = GetDeviceImei(), GPSDateTime = tststamp, DeviceSendingDateTime = speedInString,Longitude = mCurrentLocation.Longitude, Latitude = mCurrentLocation.Latitude, Heading = mCurrentLocation.Bearing, EventID = EventId, IgnitionStatus = 1, Odometer = Math.Round(TotalDistance,3), Hdop = 9, Speed = Math.Round(mCurrentLocation.Speed * 3.6,2), Battery = GetDeviceStatus() });
 
                 GenericMessage doc = new GenericMessage();
                 doc.CompanyName = "WhiteLabel";
@@ -375,7 +383,7 @@ namespace GpsTracker
                 {
                     var dbPath = Path.Combine(
                            System.Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments), "TrackApp.db");
-                    var db = new SQLiteConnection(dbPath);
+                    using var db = new SQLiteConnection(dbPath);
 
                     // SQLite-net creates the table only if it does not exist yet, so calling this
                     // on every fix is cheap.
@@ -387,7 +395,7 @@ namespace GpsTracker
                     {
                         foreach (var gps in _gpsList)
                         {
-                            GpsLogData dataToAdd = new GpsLogData { Latitude = gps.Latitude, Longitude = gps.Longitude, Altitude = gps.Altitude, Speed = gps.Speed, Heading = gps.Heading, DeviceSendingDateTime = gps.DeviceSendingDateTime, IgnitionStatus = gps.IgnitionStatus, Hdop = gps.Hdop, Battery = gps.Battery, Odometer = gps.Odometer, EventId = gps.EventID, Imei = gps.IMEI, CompanyName = gps.CompanyName };
+                            GpsLogData dataToAdd = new GpsLogData { Latitude = gps.Latitude, Longitude = gps.Longitude, Altitude = gps.Altitude, Speed = gps.Speed, Heading = gps.Heading, GpsDateTime = gps.GPSDateTime, DeviceSendingDateTime = gps.DeviceSendingDateTime, IgnitionStatus = gps.IgnitionStatus, Hdop = gps.Hdop, Battery = gps.Battery, Odometer = gps.Odometer, EventId = gps.EventID, Imei = gps.IMEI, CompanyName = gps.CompanyName };
                             db.Insert(dataToAdd);
                         }
                         _gpsList.Clear();
@@ -399,21 +407,31 @@ namespace GpsTracker
 
                     // Stored rows are flushed only while a network is connected. Offline fixes
                     // build up in the database until a later fix arrives with the network up.
-                    if (db.Table<GpsLogData>().Count() != 0 && isNetworkAvailable == true)
+                    // The flush runs off the UI thread, on its own connection, and only after the
+                    // previous flush has finished, so no row is sent twice.
+                    _sendTask = _sendTask.ContinueWith(previous =>
                     {
-                        foreach (GpsLogData objItem in db.Table<GpsLogData>())
+                        using (var db = new SQLiteConnection(dbPath))
                         {
-                            Android.Util.Log.Debug(TAG, "SEND STRING " + objItem.Id);
-                            // Each stored row triggers a send of the current fix's XML body, not
-                            // of that row's contents.
-                            SendXmlMessageToServer(body);
+                            if (db.Table<GpsLogData>().Count() != 0 && isNetworkAvailable == true)
+                            {
+                                foreach (GpsLogData objItem in db.Table<GpsLogData>())
+                                {
+                                    Android.Util.Log.Debug(TAG, "SEND STRING " + objItem.Id);
+                                    // Each stored row sends the XML of its own fix.
+                                    GenericMessage message = new GenericMessage { CompanyName = objItem.CompanyName, IMEI = objItem.Imei, GPSDateTime = objItem.GpsDateTime, DeviceSendingDateTime = objItem.DeviceSendingDateTime, Longitude = objItem.Longitude, Latitude = objItem.Latitude, Altitude = objItem.Altitude, Heading = objItem.Heading, EventID = objItem.EventId, IgnitionStatus = objItem.IgnitionStatus, Odometer = objItem.Odometer, Hdop = objItem.Hdop, Speed = objItem.Speed, Battery = objItem.Battery, Accuracy = objItem.Accuracy };
 
-                            // SendXmlMessageToServer catches its own exceptions, so this row is
-                            // deleted whether or not the send reached the server.
-                            db.Delete<GpsLogData>(objItem.Id);
-                            Android.Util.Log.Debug(TAG, "DELETE RECORD " + objItem.Id);
+                                    // The row is deleted only once its message went out, else it
+                                    // stays for a later flush.
+                                    if (SendXmlMessageToServer(ConvertToXml.ConvertObjectToXmlString(message)))
+                                    {
+                                        db.Delete<GpsLogData>(objItem.Id);
+                                        Android.Util.Log.Debug(TAG, "DELETE RECORD " + objItem.Id);
+                                    }
+                                }
+                            }
                         }
-                    }
+                    });
 
                 }
                 catch (Java.Net.UnknownServiceException exp)
@@ -441,7 +459,7 @@ namespace GpsTracker
         {
             base.OnStart();
             // Connects only when both location providers are on. Otherwise the client stays
-            // disconnected until a later OnStart.
+            // disconnected until a later OnStart or a tap on Start updates.
             if (!CheckLocationStatus())
             {
                 EventId = 7;
@@ -551,13 +569,13 @@ namespace GpsTracker
         }
 
 
-        public void SendXmlMessageToServer(string xmlMessage)
+        public bool SendXmlMessageToServer(string xmlMessage)
         {
             try
             {
                 // The socket is closed when the using block ends, so every message opens a fresh
-                // TCP connection. The call is synchronous and blocks the calling thread, which is
-                // the UI thread when called from UpdateUi.
+                // TCP connection. The call is synchronous and blocks the calling thread, so
+                // UpdateUi calls it off the UI thread. Returns whether the message went out.
                 using (var client = new Socket(AddressFamily.InterNetwork, SocketType.Stream, ProtocolType.Tcp))
                 {
                     var endPoint = new IPEndPoint(IPAddress.Parse(Android.Preferences.PreferenceManager.GetDefaultSharedPreferences(this).GetString("server_address", "203.0.113.10")), 10001);
@@ -569,11 +587,12 @@ namespace GpsTracker
                     byte[] msg = Encoding.UTF8.GetBytes(xmlMessage);
                     client.Send(msg);
                 }
-
+                return true;
             }
             catch (Exception e)
             {
                 Console.WriteLine(e.Message);
+                return false;
             }
 
         }

@@ -4,6 +4,8 @@ using System.IO;
 using System.Linq;
 using System.Net;
 using System.Net.Sockets;
+using System.Reflection;
+using System.Threading.Tasks;
 using System.Xml.Linq;
 using Android.Locations;
 using Android.Preferences;
@@ -40,6 +42,13 @@ namespace GpsTracker.Tests
 
         public MainActivity Launch() => Phone.Launch(Activity);
 
+        /// <summary>Waits until the activity's sends, which run off the UI thread, are done.</summary>
+        public static void WaitForSends() => ((Task)typeof(MainActivity).GetField("_sendTask", BindingFlags.NonPublic | BindingFlags.Static).GetValue(null)).Wait();
+
+        /// <summary>The tracking server goes down (connections to it are refused) or comes back.</summary>
+        public void StopServer() => server.Stop();
+        public void StartServer() => server.Start();
+
         public static void Fix(double latitude, double longitude, float speed = 10) =>
             Phone.ReportFix(new Location("fused") { Latitude = latitude, Longitude = longitude, Speed = speed, Bearing = 90, Accuracy = 5, Time = DateTimeOffset.Now.ToUnixTimeMilliseconds() });
 
@@ -54,6 +63,7 @@ namespace GpsTracker.Tests
         /// <summary>The messages that reached the tracking server since the last call.</summary>
         public List<XElement> Messages()
         {
+            WaitForSends();
             var messages = new List<XElement>();
             while (server.Pending())
                 using (var client = server.AcceptTcpClient())
@@ -66,12 +76,14 @@ namespace GpsTracker.Tests
 
         public int StoredRows()
         {
+            WaitForSends();
             using (var db = new SQLiteConnection(Path.Combine(home, "Documents", "TrackApp.db")))
                 return db.ExecuteScalar<int>("select count(*) from GpsLogData");
         }
 
         public void Dispose()
         {
+            WaitForSends();
             server.Stop();
             Phone.Reset();
             Directory.Delete(home, true);

@@ -79,6 +79,12 @@ namespace GpsTracker.Tests
                 Assert.True(host.Enabled(Start));
                 Host.Fix(52.52, 13.405);
                 Assert.Empty(host.Messages());
+                // The user turns location on without leaving the activity and taps Start.
+                Phone.NetworkLocationEnabled = true;
+                host.Press(Start);
+                Phone.RunPending();
+                Host.Fix(52.53, 13.41);
+                Assert.Equal(new[] { 7, 124 }, Host.Events(host.Messages()));
             }
         }
 
@@ -114,8 +120,23 @@ namespace GpsTracker.Tests
                 Phone.NetworkConnected = true;
                 Host.Fix(52.54, 13.42);
                 var messages = host.Messages();
-                Assert.Equal(3, messages.Count);
-                Assert.All(messages, m => Assert.Equal(52.54, (double)m.Element("Latitude")));
+                Assert.Equal(new[] { 52.52, 52.53, 52.54 }, messages.Select(m => (double)m.Element("Latitude")));
+                Assert.All(messages, m => Assert.Matches("^[0-9]{14}$", (string)m.Element("GPSDateTime")));
+                Assert.Equal(0, host.StoredRows());
+            }
+        }
+
+        [Fact]
+        public void Job9_RowsStayWhileTheServerIsUnreachable()
+        {
+            using (var host = Tracking())
+            {
+                host.StopServer();
+                Host.Fix(52.52, 13.405);
+                Assert.Equal(1, host.StoredRows());
+                host.StartServer();
+                Host.Fix(52.53, 13.41);
+                Assert.Equal(new[] { 52.52, 52.53 }, host.Messages().Select(m => (double)m.Element("Latitude")));
                 Assert.Equal(0, host.StoredRows());
             }
         }
@@ -201,6 +222,9 @@ namespace GpsTracker.Tests
                 Host.Fix(0, 0);
                 Host.Fix(1, 0);
                 Assert.StartsWith("Odometer=110.5", host.Rows[6]);
+                Host.Fix(2, 0);
+                Assert.StartsWith("Odometer=221.1", host.Rows[6]);
+                Assert.InRange(host.Messages().Select(m => (double)m.Element("Odometer")).Last(), 221.1, 221.2);
             }
         }
 
