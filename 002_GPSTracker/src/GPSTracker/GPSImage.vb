@@ -8,19 +8,19 @@ Namespace GPSTracker
 ''' </summary>
 Public Class GPSImage
     Private _IMEI As String = ""
-    Private _AlarmCase As String = "" ' Á÷Á¿±¨¾¯-0x01 ¹ÊÕÏ±¨¾¯-0x02 ×²»÷±¨¾¯-0x03 ÕÙ¼¯±¨¾¯-0x04 Î¶¶È±¨¾¯-0x05 ¾³Íâ±¨¾¯-0x06 ÒÆ¶¯±¨¾¯-0x08
+    Private _AlarmCase As String = "" ' 流量报警-0x01 故障报警-0x02 撞击报警-0x03 召集报警-0x04 味度报警-0x05 境外报警-0x06 移动报警-0x08
     Private _AlarmTime As String 'yyyy-mm-dd hh24:mi:ss
-    Private _LocationX As Double '¾­¶È
-    Private _LocationY As Double 'Î³¶È
+    Private _LocationX As Double '经度
+    Private _LocationY As Double '纬度
     Private _TEL As String
     Private _Speed As Double
-    Private _Direction As Double 'ÕýÎ÷±±ÎªÁã¶È£¬ÕýÄÏÎª180¶È£¬0~360¶È£¬Ë³ÉñÕë·½Ïò
-    Private _Altitude As Double '¸ß¶È
-    Private _Oil As Double '´øÓÍÁ¿
-    Private _Temperature As Double '»·¾³Î¶¶È
+    Private _Direction As Double '正西北为零度，正南为180度，0~360度，顺神针方向
+    Private _Altitude As Double '高度
+    Private _Oil As Double '带油量
+    Private _Temperature As Double '环境味度
     Private _LBS As Boolean
     Private _ReceiveStartTime As DateTime
-    Private _ReceiveTimes As Integer = 0 '½ÓÊÕ´ÎÊý
+    Private _ReceiveTimes As Integer = 0 '接收次数
     Private _PackageCount As Integer = 0
     Private _ReceivedPackageNum As Integer = 0
     Private _Data As String = ""
@@ -134,7 +134,7 @@ Public Class GPSImage
     ''' True once more than 30 whole seconds have passed since ReceiveStartTime. Any exception reads
     ''' as not timed out.
     ''' </summary>
-    ReadOnly Property IsReveiveTimeOut() As Boolean
+    ReadOnly Property IsReceiveTimeOut() As Boolean
         Get
             Try
                 If String.IsNullOrEmpty(_ReceiveStartTime.ToString) = True Then
@@ -217,14 +217,14 @@ Public Class GPSImage
             ' A millisecond timestamp plus the IMEI keeps names apart. Two saves for one IMEI
             ' within the same millisecond would get the same name.
             Dim strImageName As String = DateTime.Now.ToString("yyyyMMddHHmmssfff") & "_" & _IMEI & ".jpg"
-            Using imageStream As New System.IO.MemoryStream(OutData) 'Ê¹ÓÃÊý¾Ý´´½¨Ò»¸öÄÚ´æÁ÷
+            Using imageStream As New System.IO.MemoryStream(OutData) '使用数据创建一个内存流
                 ' Decoding runs before the folder check, so bytes that are not an image write nothing.
-                Using img As Image = Image.FromStream(imageStream) 'Ê¹ÓÃÄÚ´æÁ÷¹¹ÔìÒ»¸öÍ¼Æ¬
+                Using img As Image = Image.FromStream(imageStream) '使用内存流构造一个图片
                     ' The folder sits beside the executable and is created on first use.
                     If Not System.IO.Directory.Exists(My.Application.Info.DirectoryPath & "\AlarmImages") Then
                         System.IO.Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\AlarmImages")
                     End If
-                    img.Save(My.Application.Info.DirectoryPath & "\AlarmImages\" & strImageName) '°ÑÍ¼Æ¬ÒÔjpg¸ñÊ½±£´æµ½Ä¿Â¼ÏÂ
+                    img.Save(My.Application.Info.DirectoryPath & "\AlarmImages\" & strImageName) '把图片以jpg格式保存到目录下
                 End Using
             End Using
             Save = strImageName

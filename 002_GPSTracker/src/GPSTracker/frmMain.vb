@@ -75,7 +75,7 @@ Public Class frmMain
     End Sub
 
     'MDI子窗体关闭后复位状态栏
-    Public Sub CloseMDIChildenForm()
+    Public Sub CloseMDIChildForm()
         labStatus.Text = ""
         pbMain.Value = 0
         pbMain.Visible = False

@@ -7,7 +7,7 @@ Public Class frmPointAlarmLog
         Me.Close()
     End Sub
 
-    Private Sub frmAlarm_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPointAlarmLog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Text = GetLanguageString("AlarmLog")
         Me.GridAlarmLog.Columns(0).HeaderText = GetLanguageString("Grid_ID")
         Me.GridAlarmLog.Columns(1).HeaderText = GetLanguageString("Grid_PointID")

@@ -23,7 +23,7 @@ Partial Class frmSystemLog
         Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Dim DataGridViewCellStyle2 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmSystemLog))
-        Me.GridAlarmCase = New System.Windows.Forms.DataGridView
+        Me.GridSystemLog = New System.Windows.Forms.DataGridView
         Me.Column6 = New System.Windows.Forms.DataGridViewCheckBoxColumn
         Me.Column0 = New System.Windows.Forms.DataGridViewTextBoxColumn
         Me.Column1 = New System.Windows.Forms.DataGridViewTextBoxColumn
@@ -37,37 +37,37 @@ Partial Class frmSystemLog
         Me.btClearSelect = New System.Windows.Forms.ToolStripButton
         Me.btSelectAll = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
-        Me.btRefush = New System.Windows.Forms.ToolStripButton
+        Me.btRefresh = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator3 = New System.Windows.Forms.ToolStripSeparator
         Me.btDelete = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
         Me.btSearch = New System.Windows.Forms.ToolStripButton
         Me.tbtxtKey = New System.Windows.Forms.ToolStripTextBox
         Me.labSearchDay = New System.Windows.Forms.ToolStripLabel
-        CType(Me.GridAlarmCase, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.GridSystemLog, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.ToolStrip1.SuspendLayout()
         Me.SuspendLayout()
         '
-        'GridAlarmCase
+        'GridSystemLog
         '
-        Me.GridAlarmCase.AllowUserToAddRows = False
-        Me.GridAlarmCase.AllowUserToDeleteRows = False
-        Me.GridAlarmCase.AllowUserToResizeRows = False
-        Me.GridAlarmCase.BorderStyle = System.Windows.Forms.BorderStyle.None
-        Me.GridAlarmCase.ColumnHeadersHeight = 25
-        Me.GridAlarmCase.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
-        Me.GridAlarmCase.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column6, Me.Column0, Me.Column1, Me.Column2, Me.Column3, Me.Column5})
-        Me.GridAlarmCase.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.GridAlarmCase.Location = New System.Drawing.Point(0, 34)
-        Me.GridAlarmCase.Margin = New System.Windows.Forms.Padding(0)
-        Me.GridAlarmCase.MultiSelect = False
-        Me.GridAlarmCase.Name = "GridAlarmCase"
-        Me.GridAlarmCase.ReadOnly = True
-        Me.GridAlarmCase.RowHeadersWidth = 25
-        Me.GridAlarmCase.RowTemplate.Height = 25
-        Me.GridAlarmCase.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
-        Me.GridAlarmCase.Size = New System.Drawing.Size(782, 542)
-        Me.GridAlarmCase.TabIndex = 19
+        Me.GridSystemLog.AllowUserToAddRows = False
+        Me.GridSystemLog.AllowUserToDeleteRows = False
+        Me.GridSystemLog.AllowUserToResizeRows = False
+        Me.GridSystemLog.BorderStyle = System.Windows.Forms.BorderStyle.None
+        Me.GridSystemLog.ColumnHeadersHeight = 25
+        Me.GridSystemLog.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.DisableResizing
+        Me.GridSystemLog.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.Column6, Me.Column0, Me.Column1, Me.Column2, Me.Column3, Me.Column5})
+        Me.GridSystemLog.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.GridSystemLog.Location = New System.Drawing.Point(0, 34)
+        Me.GridSystemLog.Margin = New System.Windows.Forms.Padding(0)
+        Me.GridSystemLog.MultiSelect = False
+        Me.GridSystemLog.Name = "GridSystemLog"
+        Me.GridSystemLog.ReadOnly = True
+        Me.GridSystemLog.RowHeadersWidth = 25
+        Me.GridSystemLog.RowTemplate.Height = 25
+        Me.GridSystemLog.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
+        Me.GridSystemLog.Size = New System.Drawing.Size(782, 542)
+        Me.GridSystemLog.TabIndex = 19
         '
         'Column6
         '
@@ -122,7 +122,7 @@ Partial Class frmSystemLog
         Me.ToolStrip1.BackgroundImage = My.Resources.Resources.ToolBar_bg
         Me.ToolStrip1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Stretch
         Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.labTitle, Me.btQuit, Me.ToolStripSeparator4, Me.btClearSelect, Me.btSelectAll, Me.ToolStripSeparator2, Me.btRefush, Me.ToolStripSeparator3, Me.btDelete, Me.ToolStripSeparator1, Me.btSearch, Me.tbtxtKey, Me.labSearchDay})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.labTitle, Me.btQuit, Me.ToolStripSeparator4, Me.btClearSelect, Me.btSelectAll, Me.ToolStripSeparator2, Me.btRefresh, Me.ToolStripSeparator3, Me.btDelete, Me.ToolStripSeparator1, Me.btSearch, Me.tbtxtKey, Me.labSearchDay})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Padding = New System.Windows.Forms.Padding(0, 2, 1, 2)
@@ -180,14 +180,14 @@ Partial Class frmSystemLog
         Me.ToolStripSeparator2.Name = "ToolStripSeparator2"
         Me.ToolStripSeparator2.Size = New System.Drawing.Size(6, 25)
         '
-        'btRefush
+        'btRefresh
         '
-        Me.btRefush.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
-        Me.btRefush.Image = CType(resources.GetObject("btRefush.Image"), System.Drawing.Image)
-        Me.btRefush.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.btRefush.Name = "btRefush"
-        Me.btRefush.Size = New System.Drawing.Size(52, 27)
-        Me.btRefush.Text = "刷新"
+        Me.btRefresh.Alignment = System.Windows.Forms.ToolStripItemAlignment.Right
+        Me.btRefresh.Image = CType(resources.GetObject("btRefresh.Image"), System.Drawing.Image)
+        Me.btRefresh.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.btRefresh.Name = "btRefresh"
+        Me.btRefresh.Size = New System.Drawing.Size(52, 27)
+        Me.btRefresh.Text = "刷新"
         '
         'ToolStripSeparator3
         '
@@ -243,14 +243,14 @@ Partial Class frmSystemLog
         Me.AutoScaleDimensions = New System.Drawing.SizeF(7.0!, 17.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(782, 576)
-        Me.Controls.Add(Me.GridAlarmCase)
+        Me.Controls.Add(Me.GridSystemLog)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Font = New System.Drawing.Font("微软雅黑", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.Margin = New System.Windows.Forms.Padding(3, 5, 3, 5)
         Me.Name = "frmSystemLog"
         Me.Text = "报警记录"
-        CType(Me.GridAlarmCase, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.GridSystemLog, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ToolStrip1.ResumeLayout(False)
         Me.ToolStrip1.PerformLayout()
         Me.ResumeLayout(False)
@@ -259,12 +259,12 @@ Partial Class frmSystemLog
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
     Friend WithEvents labTitle As System.Windows.Forms.ToolStripLabel
     Friend WithEvents btQuit As System.Windows.Forms.ToolStripButton
-    Friend WithEvents GridAlarmCase As System.Windows.Forms.DataGridView
+    Friend WithEvents GridSystemLog As System.Windows.Forms.DataGridView
     Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents btClearSelect As System.Windows.Forms.ToolStripButton
     Friend WithEvents btSelectAll As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents btRefush As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btRefresh As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents btDelete As System.Windows.Forms.ToolStripButton
     Friend WithEvents btSearch As System.Windows.Forms.ToolStripButton

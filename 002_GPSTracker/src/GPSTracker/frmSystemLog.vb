@@ -4,17 +4,17 @@ Imports System.Data.SqlClient
 Namespace GPSTracker
 Public Class frmSystemLog 
 
-    Private Sub tbSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSelectAll.Click
+    Private Sub btSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSelectAll.Click
         Dim J As Integer
-        For J = 0 To GridAlarmCase.Rows.Count - 1
-            GridAlarmCase.Rows(J).Cells(0).Value = True
+        For J = 0 To GridSystemLog.Rows.Count - 1
+            GridSystemLog.Rows(J).Cells(0).Value = True
         Next J
     End Sub
 
-    Private Sub tbClearSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btClearSelect.Click
+    Private Sub btClearSelect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btClearSelect.Click
         Dim J As Integer
-        For J = 0 To GridAlarmCase.Rows.Count - 1
-            GridAlarmCase.Rows(J).Cells(0).Value = False
+        For J = 0 To GridSystemLog.Rows.Count - 1
+            GridSystemLog.Rows(J).Cells(0).Value = False
         Next J
     End Sub
 
@@ -22,28 +22,28 @@ Public Class frmSystemLog
         Close()
     End Sub
 
-    Private Sub tbSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSearch.Click
+    Private Sub btSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btSearch.Click
         ReadData()
     End Sub
 
-    Private Sub tbDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDelete.Click
+    Private Sub btDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btDelete.Click
         Try
             Dim I, J As Integer
             I = 0
             J = 0
-            For I = 0 To GridAlarmCase.Rows.Count - 1
+            For I = 0 To GridSystemLog.Rows.Count - 1
                 ' Checked rows are counted first so the confirmation box only appears when at
                 ' least one row is ticked.
-                If GridAlarmCase.Rows(I).Cells(0).Value = True Then J = J + 1
+                If GridSystemLog.Rows(I).Cells(0).Value = True Then J = J + 1
             Next I
             If J > 0 Then
                 If MsgBox(GetLanguageString("Msg_Delete"), MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.Yes Then
-                    For I = 0 To GridAlarmCase.Rows.Count - 1
+                    For I = 0 To GridSystemLog.Rows.Count - 1
                         ' Cells(1) is the hidden LogID column, so column order must stay as the
                         ' designer sets it. Each checked row is deleted with its own statement,
                         ' and the grid is only reloaded after the loop so row indexes stay valid
                         ' while iterating.
-                        If GridAlarmCase.Rows(I).Cells(0).Value = True Then ExecuteSQL("Delete * From SystemLog Where LogID=" & GridAlarmCase.Rows(I).Cells(1).Value)
+                        If GridSystemLog.Rows(I).Cells(0).Value = True Then ExecuteSQL("Delete * From SystemLog Where LogID=" & GridSystemLog.Rows(I).Cells(1).Value)
                     Next I
                     ReadData()
                     MsgBox(GetLanguageString("Msg_DeleteOK"), MsgBoxStyle.Information + MsgBoxStyle.OkOnly)
@@ -54,11 +54,11 @@ Public Class frmSystemLog
         End Try
     End Sub
 
-    Private Sub frmAlarmCase_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        frmMain.CloseMDIChildenForm()
+    Private Sub frmSystemLog_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        frmMain.CloseMDIChildForm()
     End Sub
 
-    Private Sub frmAlarmCase_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmSystemLog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Language()
         ReadData()
         btDelete.Enabled = GetUserRight("SystemLog", "Delete")
@@ -71,7 +71,7 @@ Public Class frmSystemLog
             ' Formatting to a date drops the time, so "7" means everything since midnight seven
             ' days before today. The # marks delimit a Jet/Access date literal.
             mySQL = "Select * From SystemLog Where LogDateTime>=#" & Format(DateAdd(DateInterval.Day, -Val(tbtxtKey.Text), Now()), "yyyy-MM-dd") & "# ORDER BY LogID Desc"
-            With GridAlarmCase
+            With GridSystemLog
                 ' The grid is cleared before the query, so it stays empty if loading fails.
                 .Rows.Clear()
 
@@ -112,20 +112,20 @@ Public Class frmSystemLog
         labTitle.Text = GetLanguageString("CurrentLocation") & Text
         labSearchDay.Text = GetLanguageString("labSearchDay")
         btDelete.Text = GetLanguageString("btDelete")
-        btRefush.Text = GetLanguageString("btRefush")
+        btRefresh.Text = GetLanguageString("btRefush")
         btSearch.Text = GetLanguageString("btSearch")
         btSelectAll.Text = GetLanguageString("btSelectAll")
         btClearSelect.Text = GetLanguageString("btClearSelect")
         btQuit.Text = GetLanguageString("btQuit")
 
-        GridAlarmCase.Columns(1).HeaderText = GetLanguageString("Grid_ID")
-        GridAlarmCase.Columns(2).HeaderText = GetLanguageString("Grid_DateTime")
-        GridAlarmCase.Columns(3).HeaderText = GetLanguageString("Grid_UserID")
-        GridAlarmCase.Columns(4).HeaderText = GetLanguageString("Grid_FormID")
-        GridAlarmCase.Columns(5).HeaderText = GetLanguageString("Grid_Description")
+        GridSystemLog.Columns(1).HeaderText = GetLanguageString("Grid_ID")
+        GridSystemLog.Columns(2).HeaderText = GetLanguageString("Grid_DateTime")
+        GridSystemLog.Columns(3).HeaderText = GetLanguageString("Grid_UserID")
+        GridSystemLog.Columns(4).HeaderText = GetLanguageString("Grid_FormID")
+        GridSystemLog.Columns(5).HeaderText = GetLanguageString("Grid_Description")
     End Sub
 
-    Private Sub btRefush_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRefush.Click
+    Private Sub btRefresh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRefresh.Click
         ReadData()
     End Sub
 
@@ -137,10 +137,10 @@ Public Class frmSystemLog
         End If
     End Sub
 
-    Private Sub GridAlarmCase_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GridAlarmCase.CellContentClick
+    Private Sub GridAlarmCase_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles GridSystemLog.CellContentClick
         If e.ColumnIndex = 0 Then
             ' The grid is read-only, so the checkbox is toggled here in code.
-            GridAlarmCase.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Not (GridAlarmCase.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
+            GridSystemLog.Rows(e.RowIndex).Cells(e.ColumnIndex).Value = Not (GridSystemLog.Rows(e.RowIndex).Cells(e.ColumnIndex).Value)
         End If
     End Sub
 

@@ -50,7 +50,7 @@ Public Class frmSystemSettings
         labEmailPassword.Text = GetLanguageString("labPassword")
     End Sub
 
-    Private Sub frmAlarmTypeDetail_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSystemSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Any failure, such as the host lookup, is skipped and loading goes on, so the remaining
         ' fields still get their saved values.
         On Error Resume Next

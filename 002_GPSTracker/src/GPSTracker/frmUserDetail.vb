@@ -15,7 +15,7 @@ Public Class frmUserDetail
         TreeDataSet = GetDataSet("SELECT 'Root' AS ParentID,A.ModuleID,A.ResourceID,iif(isnull(B.FunctionID),'',B.FunctionID) as FunctionID " _
             & "FROM [Module] A LEFT JOIN (SELECT * FROM [UserFunction] WHERE UserID='" & ID & "' AND FunctionID='View') B ON A.ModuleID=B.ModuleID " _
             & "ORDER BY A.OrderID")
-        ReadFuncton("Root", Nothing)
+        ReadFunction("Root", Nothing)
 
         For c As Integer = 0 To TreeView1.Nodes.Count - 1
             TreeView1.Nodes(c).Expand()
@@ -118,7 +118,7 @@ Public Class frmUserDetail
         chkSelectAll.Text = GetLanguageString("btSelectAll")
     End Sub
 
-    Public Sub ReadFuncton(ByVal ParentID As String, ByVal pNode As TreeNode)
+    Public Sub ReadFunction(ByVal ParentID As String, ByVal pNode As TreeNode)
         Dim TreeDV As New DataView
         TreeDV.Table = TreeDataSet.Tables(0)
         TreeDV.RowFilter = "ParentID='" & ParentID.ToString & "'"
@@ -153,7 +153,7 @@ Public Class frmUserDetail
                     pNode.Expand()
                 End If
 
-                ReadFuncton(NodeText, TN)
+                ReadFunction(NodeText, TN)
             End With
         Next
     End Sub

@@ -10,7 +10,7 @@ Module mdlDB
     ''' <summary>
     ''' Any error returns Nothing instead of throwing.
     ''' </summary>
-    Public Function GetDataSet(ByVal sqlstr As String) As DataSet '²éÑ¯Êý¾Ý¿â²¢·µ»ØDataSet
+    Public Function GetDataSet(ByVal sqlstr As String) As DataSet '查询数据库并返回DataSet
         Dim CN As New OleDbConnection
         Dim dst As New DataSet
         Dim da As New OleDbDataAdapter

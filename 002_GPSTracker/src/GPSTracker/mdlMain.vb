@@ -150,7 +150,7 @@ Module mdlMain
                     ' This builds the path from the root down by recursion, for example
                     ' "Head/Branch/Team". A ParentGroupID of "0000" marks a top-level group. A
                     ' missing parent gives an empty part, so the path starts with "/".
-                    Return ReadGroupName(CType(dsGroup.Tables(0).Rows(0)("ParentGroupID").ToString, String)) & "/" & RTrim(dsGroup.Tables(0).Rows(0)("Name").ToString)
+                    Return ReadGroupName(dsGroup.Tables(0).Rows(0)("ParentGroupID").ToString) & "/" & RTrim(dsGroup.Tables(0).Rows(0)("Name").ToString)
                 Else
                     Return RTrim(dsGroup.Tables(0).Rows(0)("Name").ToString)
                 End If
@@ -341,13 +341,13 @@ Module mdlMain
         Dim tmp() As Byte
         ' The cell ID goes into bytes 48 to 51 high byte first, and the LAC into 52 to 55 the same
         ' way. BitConverter gives little-endian bytes on Windows, so they are copied in reverse.
-        tmp = BitConverter.GetBytes(CType(cellid, UInt32))
+        tmp = BitConverter.GetBytes(cellid)
         post(48) = tmp(3)
         post(49) = tmp(2)
         post(50) = tmp(1)
         post(51) = tmp(0)
 
-        tmp = BitConverter.GetBytes(CType(lac, UInt32))
+        tmp = BitConverter.GetBytes(lac)
         post(52) = tmp(3)
         post(53) = tmp(2)
         post(54) = tmp(1)

@@ -24,7 +24,7 @@ namespace GpsTracker.Tests
         }
 
         [Fact]
-        public void Job7_StartShowsTheStatusList()
+        public void StartShowsTheStatusList()
         {
             using (var host = new Host())
             {
@@ -36,7 +36,7 @@ namespace GpsTracker.Tests
         }
 
         [Fact]
-        public void Job7_WithoutPlayServicesItSaysSoAndFinishes()
+        public void WithoutPlayServicesItSaysSoAndFinishes()
         {
             using (var host = new Host())
             {
@@ -48,7 +48,7 @@ namespace GpsTracker.Tests
         }
 
         [Fact]
-        public void Job8_StartUpdatesSendsEvent7SwapsButtonsAndRequestsUpdates()
+        public void StartUpdatesSendsEvent7SwapsButtonsAndRequestsUpdates()
         {
             using (var host = new Host())
             {
@@ -67,7 +67,7 @@ namespace GpsTracker.Tests
         }
 
         [Fact]
-        public void Job8_WithLocationOffTheListSaysDisconnectedAndStartAsksToEnableIt()
+        public void WithLocationOffTheListSaysDisconnectedAndStartAsksToEnableIt()
         {
             using (var host = new Host())
             {
@@ -89,7 +89,7 @@ namespace GpsTracker.Tests
         }
 
         [Fact]
-        public void Job9_AFixIsShownStoredSentAndDeleted()
+        public void AFixIsShownStoredSentAndDeleted()
         {
             using (var host = Tracking())
             {
@@ -108,7 +108,7 @@ namespace GpsTracker.Tests
         }
 
         [Fact]
-        public void Job9_OfflineRowsStayUntilAFixComesWithTheNetworkUp()
+        public void OfflineRowsStayUntilAFixComesWithTheNetworkUp()
         {
             using (var host = Tracking())
             {
@@ -127,7 +127,7 @@ namespace GpsTracker.Tests
         }
 
         [Fact]
-        public void Job9_RowsStayWhileTheServerIsUnreachable()
+        public void RowsStayWhileTheServerIsUnreachable()
         {
             using (var host = Tracking())
             {
@@ -142,7 +142,7 @@ namespace GpsTracker.Tests
         }
 
         [Fact]
-        public void Job10_LongPressOnTheActiveRowAsksAndOkSendsEvent153()
+        public void LongPressOnTheActiveRowAsksAndOkSendsEvent153()
         {
             using (var host = Tracking())
             {
@@ -157,7 +157,7 @@ namespace GpsTracker.Tests
         }
 
         [Fact]
-        public void Job10_SosOnlyFromTheActiveRowNotOnCancelAndOfflineAsksForInternet()
+        public void SosOnlyFromTheActiveRowNotOnCancelAndOfflineAsksForInternet()
         {
             using (var host = Tracking())
             {
@@ -178,7 +178,7 @@ namespace GpsTracker.Tests
         }
 
         [Fact]
-        public void Job11_StopUpdatesSendsEvent8SwapsButtonsAndRemovesUpdates()
+        public void StopUpdatesSendsEvent8SwapsButtonsAndRemovesUpdates()
         {
             using (var host = Tracking())
             {
@@ -195,7 +195,7 @@ namespace GpsTracker.Tests
         }
 
         [Fact]
-        public void Job12_RotationKeepsTrackingTheLastLocationAndTime()
+        public void RotationKeepsTrackingTheLastLocationAndTime()
         {
             using (var host = Tracking())
             {

@@ -1,6 +1,6 @@
 Imports System.Drawing
 
-''' <summary>The rules the jobs rest on, inside the started program.</summary>
+''' <summary>The rules the screens rest on, inside the started program.</summary>
 Public Class RuleTests
 
     <Fact>
@@ -56,7 +56,7 @@ Public Class RuleTests
             D.Start(Sub(Main)
                 Main.menuSystemLog.PerformClick()
                 Dim Log As frmSystemLog = Main.MdiChildren.OfType(Of frmSystemLog).Single()
-                Dim Grid As DataGridView = Log.GridAlarmCase
+                Dim Grid As DataGridView = Log.GridSystemLog
                 Assert.Equal("today b,today a", Desk.Column(Grid, 5))
                 Dim Letter As New KeyPressEventArgs("x"c), Digit As New KeyPressEventArgs("5"c)
                 Desk.Raise(Log.tbtxtKey.TextBox, "OnKeyPress", Letter)

@@ -1,7 +1,7 @@
 Imports System.Net
 
-''' <summary>Jobs 1 to 6, each from the program's start as user admin on a fresh database.</summary>
-Public Class JobTests
+''' <summary>The screens, each from the program's start as user admin on a fresh database.</summary>
+Public Class ScreenTests
 
     ' As the user does: picks P1 in the main window's point list and double-clicks it.
     Private Shared Function OpenAlarmLog(ByVal Main As frmMain) As DataGridView
@@ -11,7 +11,7 @@ Public Class JobTests
     End Function
 
     <Fact>
-    Public Sub Job1_MainWindowOpensWithLanguageTextsViewRightsAndPoints()
+    Public Sub MainWindowOpensWithLanguageTextsViewRightsAndPoints()
         Using D As New Desk
             D.AddAlarms("")
             D.Sql("Delete From UserFunction Where ModuleID='SystemLog' And FunctionID='View'")
@@ -26,7 +26,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job2_SystemLogListsTodayWithProgressAndRefreshes()
+    Public Sub SystemLogListsTodayWithProgressAndRefreshes()
         Using D As New Desk
             D.Sql("Insert Into SystemLog (LogDateTime, Description) Values (@p0, 'yesterday')", Now.AddDays(-1).ToString("yyyy-MM-dd HH:mm:ss"))
             D.Sql("Insert Into SystemLog (Description) Values ('today')")
@@ -35,20 +35,20 @@ Public Class JobTests
                 AddHandler Main.labStatus.TextChanged, Sub() Status.Add(Main.labStatus.Text)
                 Main.menuSystemLog.PerformClick()
                 Dim Log As frmSystemLog = Main.MdiChildren.OfType(Of frmSystemLog).Single()
-                Assert.Equal("today", Desk.Column(Log.GridAlarmCase, 5))
+                Assert.Equal("today", Desk.Column(Log.GridSystemLog, 5))
                 Assert.Equal({"Loading...", ""}, Status)
                 Assert.Equal(1, Main.pbMain.Maximum)
                 Assert.False(Main.pbMain.Visible)
                 Assert.True(Log.btDelete.Enabled)
                 D.Sql("Insert Into SystemLog (Description) Values ('later')")
-                Log.btRefush.PerformClick()
-                Assert.Equal("later,today", Desk.Column(Log.GridAlarmCase, 5))
+                Log.btRefresh.PerformClick()
+                Assert.Equal("later,today", Desk.Column(Log.GridSystemLog, 5))
             End Sub)
         End Using
     End Sub
 
     <Fact>
-    Public Sub Job3_SystemSettingsLoadsAndSaves()
+    Public Sub SystemSettingsLoadsAndSaves()
         Using D As New Desk
             SaveSetting(Desk.Title, "Settings", "ServerIP", "127.0.0.1")
             SaveSetting(Desk.Title, "Settings", "EmailServer", "mail.test")
@@ -70,7 +70,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job4_UserIsAddedThenEditedWithRights()
+    Public Sub UserIsAddedThenEditedWithRights()
         Using D As New Desk
             Dim UserRow As Func(Of Object) = Function() D.Sql("Select Name || '|' || Password || '|' || Remark || '|' || (Select group_concat(F) From (Select ModuleID || '.' || FunctionID As F From UserFunction Where UserID='u1' Order By F)) From [User] Where UserID='u1'")
             D.Start(Sub(Main)
@@ -108,7 +108,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job5_PointListOpensAlarmLogNewestFirst()
+    Public Sub PointListOpensAlarmLogNewestFirst()
         Using D As New Desk
             D.AddAlarms("")
             D.Start(Sub(Main)
@@ -121,7 +121,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Job6_AlarmRowShowsDetailAndShowsPointOnMainWindow()
+    Public Sub AlarmRowShowsDetailAndShowsPointOnMainWindow()
         Using D As New Desk
             D.AddAlarms("")
             D.Sql("Update AlarmLog Set Oil=40, Oil2=55")
