@@ -87,12 +87,6 @@ namespace Android.Gms.Common.Apis
 
             public Builder(Context context) { }
 
-            public Builder(Context context, IConnectionCallbacks connectedListener, IOnConnectionFailedListener connectionFailedListener)
-            {
-                client.callbacks = connectedListener;
-                client.failedListener = connectionFailedListener;
-            }
-
             public Builder AddApi(Api api) => this;
             public Builder AddConnectionCallbacks(IConnectionCallbacks listener) { client.callbacks = listener; return this; }
             public Builder AddOnConnectionFailedListener(IOnConnectionFailedListener listener) { client.failedListener = listener; return this; }

@@ -102,13 +102,6 @@ namespace GpsTracker
             _listView.ItemLongClick += _listView_ItemLongClick;
             if (_isGooglePlayServicesInstalled)
             {
-                mGoogleApiClient = new GoogleApiClient.Builder(this, this, this)
-                .AddApi(LocationServices.API)
-                .Build();
-                mLocationRequest = new LocationRequest();
-
-                // Replaces the client and request created just above with ones that have this
-                // activity's connection callbacks registered.
                 BuildGoogleApiClient();
                 // Restores state after the client exists, because UpdateUi may run from here.
                 UpdateValuesFromBundle(savedInstanceState);
@@ -153,7 +146,7 @@ namespace GpsTracker
 
         }
 
-        public void GetUi()
+        public void ShowStatusList()
         {
             _statusItems.Add(new AndroidHelper.StatusItem { LeftItem = "Tracking Status", RightItem = _trackingStatus });
             _statusItems.Add(new AndroidHelper.StatusItem { LeftItem = "Longitude", RightItem = Longitude.ToString(CultureInfo.InvariantCulture) + degree });
@@ -178,7 +171,7 @@ namespace GpsTracker
             if (GoogleApiAvailability.Instance.IsUserResolvableError(queryResult))
             {
                 string errorString = GoogleApiAvailability.Instance.GetErrorString(queryResult);
-                Log.Error("ManActivity", "There is a problem with Google Play Services on this device: {0} - {1}",
+                Log.Error("MainActivity", "There is a problem with Google Play Services on this device: {0} - {1}",
                           queryResult, errorString);
             }
 
@@ -233,7 +226,7 @@ namespace GpsTracker
 
         public async void StartUpdatesButtonHandler(object sender, EventArgs e)
         {
-            if (!CheckLocationStatus())
+            if (!IsLocationOff())
             {
                 if ((!mRequestingLocationUpdates))
                 {
@@ -295,57 +288,45 @@ namespace GpsTracker
         {
             if (mCurrentLocation != null)
             {
-                string speedInString = "";               
-                double speedInMeter;   
+                string deviceSendingDateTime = "";               
+                double distanceInKilometres;   
               
                 Speed = mCurrentLocation.Speed;
                 if (this.LastLocation == null)
                 {
                     // On the first fix LastLocation becomes the same object as mCurrentLocation,
                     // so the first segment is 0.
-                    LastLocation = new Location("Point B");
                     LastLocation = mCurrentLocation;
-                    speedInMeter = 0;
+                    distanceInKilometres = 0;
                 }
                 else
                 {
                     // The value is in kilometres and covers only the distance since the previous
                     // fix.
-                    speedInMeter = GetDistanceInKilometres(mCurrentLocation, LastLocation);
+                    distanceInKilometres = GetDistanceInKilometres(mCurrentLocation, LastLocation);
                     LastLocation = mCurrentLocation;
                 }
                 // TotalDistance is the odometer so far, with this call's segment added below.
                 double TotalDistance = Odometer;
                 if (LastLocation != null)
                 {
-                    TotalDistance = TotalDistance + speedInMeter;
+                    TotalDistance = TotalDistance + distanceInKilometres;
                 }
 
                 // SimpleDateFormat uses the device's default time zone and formats the fix's epoch
                 // milliseconds as a 14-digit local timestamp.
-                var tststamp = new SimpleDateFormat("yyyyMMddHHmmss").Format(mCurrentLocation.Time);
+                var timestamp = new SimpleDateFormat("yyyyMMddHHmmss").Format(mCurrentLocation.Time);
 
                 try
                 {
                     // Builds the current local time as a 14-digit yyyyMMddHHmmss string. If
                     // parsing throws, the string stays empty.
-                    speedInString = new SimpleDateFormat("yyyyMMddHHmmss").Format(new SimpleDateFormat("yyyyMMddHHmmss").Parse(System.DateTime.Now.ToString("yyyyMMddHHmmss")));
+                    deviceSendingDateTime = new SimpleDateFormat("yyyyMMddHHmmss").Format(new SimpleDateFormat("yyyyMMddHHmmss").Parse(System.DateTime.Now.ToString("yyyyMMddHHmmss")));
                 }
                 catch (Android.Net.ParseException e)
                 {
                     e.PrintStackTrace();
                 }              
-
-                double Total = TotalDistance;
-                double Partial = TotalDistance;
-                // Partial starts equal to TotalDistance, so the loop body does not run and
-                // Odometer is the total distance so far.
-                while (Partial < TotalDistance)
-                {
-                    Total = Total + Partial;
-
-                    Partial++;
-                }
 
                 Latitude = mCurrentLocation.Latitude;
                 Longitude = mCurrentLocation.Longitude;
@@ -353,19 +334,19 @@ namespace GpsTracker
                 // Converts metres per second to km/h, so 10 m/s becomes 36.
                 Speed = Math.Round(mCurrentLocation.Speed * 3.6, 2);
                 Accuracy = mCurrentLocation.Accuracy;
-                this.GpsDateTime = tststamp;
-                Odometer = Total;
+                this.GpsDateTime = timestamp;
+                Odometer = TotalDistance;
                 Imei = GetDeviceImei();
-                GetUi();
+                ShowStatusList();
 
                 // Each fix is queued here and then moved into SQLite below.
-                _gpsList.Add(new GenericMessage { CompanyName = "WhiteLabel", IMEI = GetDeviceImei(), GPSDateTime = tststamp, DeviceSendingDateTime = speedInString,Longitude = mCurrentLocation.Longitude, Latitude = mCurrentLocation.Latitude, Heading = mCurrentLocation.Bearing, EventID = EventId, IgnitionStatus = 1, Odometer = Math.Round(TotalDistance,3), Hdop = 9, Speed = Math.Round(mCurrentLocation.Speed * 3.6,2), Battery = GetDeviceStatus() });
+                _gpsList.Add(new GenericMessage { CompanyName = "WhiteLabel", IMEI = GetDeviceImei(), GPSDateTime = timestamp, DeviceSendingDateTime = deviceSendingDateTime,Longitude = mCurrentLocation.Longitude, Latitude = mCurrentLocation.Latitude, Heading = mCurrentLocation.Bearing, EventID = EventId, IgnitionStatus = 1, Odometer = Math.Round(TotalDistance,3), Hdop = 9, Speed = Math.Round(mCurrentLocation.Speed * 3.6,2), Battery = GetBatteryLevel() });
 
                 GenericMessage doc = new GenericMessage();
                 doc.CompanyName = "WhiteLabel";
                 doc.IMEI = GetDeviceImei();
-                doc.GPSDateTime = tststamp ;             
-                doc.DeviceSendingDateTime = speedInString;
+                doc.GPSDateTime = timestamp ;             
+                doc.DeviceSendingDateTime = deviceSendingDateTime;
                 doc.Longitude = mCurrentLocation.Longitude;
                 doc.Latitude = mCurrentLocation.Latitude;
                 doc.Heading = mCurrentLocation.Bearing;
@@ -374,7 +355,7 @@ namespace GpsTracker
                 doc.EventID = EventId;
                 doc.Hdop = 9;
                 doc.Speed = Math.Round(mCurrentLocation.Speed * 3.6, 2);
-                doc.Battery = GetDeviceStatus();
+                doc.Battery = GetBatteryLevel();
 
                 string body = ConvertToXml.ConvertObjectToXmlString(doc);
                 Log.Info("MainActivity", body);
@@ -413,7 +394,7 @@ namespace GpsTracker
                     {
                         using (var db = new SQLiteConnection(dbPath))
                         {
-                            if (db.Table<GpsLogData>().Count() != 0 && isNetworkAvailable == true)
+                            if (db.Table<GpsLogData>().Count() != 0 && isNetworkAvailable)
                             {
                                 foreach (GpsLogData objItem in db.Table<GpsLogData>())
                                 {
@@ -447,7 +428,7 @@ namespace GpsTracker
             }
             else
             {
-                GetUi();
+                ShowStatusList();
             }
         }
 
@@ -460,7 +441,7 @@ namespace GpsTracker
             base.OnStart();
             // Connects only when both location providers are on. Otherwise the client stays
             // disconnected until a later OnStart or a tap on Start updates.
-            if (!CheckLocationStatus())
+            if (!IsLocationOff())
             {
                 EventId = 7;
                 mGoogleApiClient.Connect();
@@ -616,7 +597,7 @@ namespace GpsTracker
             return id;
         }
 
-        public int GetDeviceStatus()
+        public int GetBatteryLevel()
         {
             IntentFilter ifilter = new IntentFilter(Intent.ActionBatteryChanged);
 
@@ -637,7 +618,7 @@ namespace GpsTracker
             return isNetworkAvailable;
         }
 
-        public bool CheckLocationStatus()
+        public bool IsLocationOff()
         {
            LocationManager lm = (LocationManager)GetSystemService(Context.LocationService);
             // Returns true when either the GPS or the network provider is off, so callers read

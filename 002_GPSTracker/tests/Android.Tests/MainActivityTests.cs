@@ -235,10 +235,10 @@ namespace GpsTracker.Tests
             {
                 Phone.BatteryLevel = 45;
                 Phone.BatteryScale = 50;
-                Assert.Equal(90, host.Activity.GetDeviceStatus());
+                Assert.Equal(90, host.Activity.GetBatteryLevel());
                 Phone.BatteryLevel = 2;
                 Phone.BatteryScale = 3;
-                Assert.Equal(66, host.Activity.GetDeviceStatus());
+                Assert.Equal(66, host.Activity.GetBatteryLevel());
             }
         }
 
