@@ -5,8 +5,6 @@ Imports System.Data.SqlClient
 Public Class DBHelper
 
     Public Function GetDataSet(ByVal sqlstr As String) As DataSet
-        Dim runtime As DateTime = DateTime.Now
-
         Dim ds As New DataSet
         Dim conn As New SqlConnection(ConfigurationManager.AppSettings("ConnStr"))
         Dim sqlAdapter As New SqlDataAdapter
@@ -28,8 +26,6 @@ Public Class DBHelper
     ''' returning False.
     ''' </summary>
     Public Function ExecuteSQL(ByVal sqlstr As String) As Boolean
-        Dim runtime As DateTime = DateTime.Now
-
         Dim conn As New SqlConnection(ConfigurationManager.AppSettings("ConnStr"))
         conn.Open()
         Dim cmd As New SqlCommand

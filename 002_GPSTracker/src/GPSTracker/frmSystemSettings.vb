@@ -55,15 +55,12 @@ Public Class frmSystemSettings
         ' fields still get their saved values.
         On Error Resume Next
         Language()
-        Dim Item As Integer, HostName As String
+        Dim Item As Integer
         Dim net As System.Net.IPAddress
-        HostName = String.Empty
-        Dim strIPs As New System.Text.StringBuilder
         Dim myArray As System.Net.IPAddress() = System.Net.Dns.GetHostAddresses(System.Net.Dns.GetHostName)
         For Each net In myArray
             If (net.ToString.Length <= 15) And (IsNumeric(net.ToString.Replace(".", ""))) Then
                 Me.cobServer.Items.Add(net)
-                strIPs.Append(net)
             End If
         Next
         Dim strIP As String = GetHostIP()
